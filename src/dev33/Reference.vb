@@ -1,4 +1,4 @@
-Namespace dev33
+Namespace www
     
     '''<remarks/>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.34209"),  _
@@ -104,4 +104,20 @@ Namespace dev33
             End Get
         End Property
     End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.34209")>  _
+    Public Delegate Sub TimbrarCompletedEventHandler(ByVal sender As Object, ByVal e As TimbrarCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.34209")>  _
+    Public Delegate Sub AutenticarCompletedEventHandler(ByVal sender As Object, ByVal e As AutenticarCompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.34209")>  _
+    Public Delegate Sub Cancelacion_1CompletedEventHandler(ByVal sender As Object, ByVal e As Cancelacion_1CompletedEventArgs)
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.34209")>  _
+    Public Delegate Sub Cancelacion_2CompletedEventHandler(ByVal sender As Object, ByVal e As Cancelacion_2CompletedEventArgs)
 End Namespace

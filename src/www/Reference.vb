@@ -303,6 +303,102 @@ Namespace www
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://wservicios/")>  _
+    Partial Public Class wsAutenticarResponse
+        
+        Private tokenField As String
+        
+        Private codigoField As Integer
+        
+        Private mensajeField As String
+        
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public Property token() As String
+            Get
+                Return Me.tokenField
+            End Get
+            Set
+                Me.tokenField = value
+            End Set
+        End Property
+        
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public Property codigo() As Integer
+            Get
+                Return Me.codigoField
+            End Get
+            Set
+                Me.codigoField = value
+            End Set
+        End Property
+        
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public Property mensaje() As String
+            Get
+                Return Me.mensajeField
+            End Get
+            Set
+                Me.mensajeField = value
+            End Set
+        End Property
+    End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.34209"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://wservicios/")>  _
+    Partial Public Class wsCancelacionResponse
+        
+        Private acuseField As String
+        
+        Private codigoField As Integer
+        
+        Private mensajeField As String
+        
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public Property acuse() As String
+            Get
+                Return Me.acuseField
+            End Get
+            Set
+                Me.acuseField = value
+            End Set
+        End Property
+        
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public Property codigo() As Integer
+            Get
+                Return Me.codigoField
+            End Get
+            Set
+                Me.codigoField = value
+            End Set
+        End Property
+        
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public Property mensaje() As String
+            Get
+                Return Me.mensajeField
+            End Get
+            Set
+                Me.mensajeField = value
+            End Set
+        End Property
+    End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.34209"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
      System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.w3.org/2000/09/xmldsig#")>  _
     Partial Public Class KeyValueType
         
@@ -333,6 +429,96 @@ Namespace www
             End Get
             Set
                 Me.textField = value
+            End Set
+        End Property
+    End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.34209"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.w3.org/2000/09/xmldsig#")>  _
+    Partial Public Class SignatureType
+        
+        Private signatureValueField() As Byte
+        
+        Private keyInfoField As KeyInfoType
+        
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute(DataType:="base64Binary")>  _
+        Public Property SignatureValue() As Byte()
+            Get
+                Return Me.signatureValueField
+            End Get
+            Set
+                Me.signatureValueField = value
+            End Set
+        End Property
+        
+        '''<remarks/>
+        Public Property KeyInfo() As KeyInfoType
+            Get
+                Return Me.keyInfoField
+            End Get
+            Set
+                Me.keyInfoField = value
+            End Set
+        End Property
+    End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.34209"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.w3.org/2000/09/xmldsig#")>  _
+    Partial Public Class KeyInfoType
+        
+        Private keyValueField As KeyValueType
+        
+        '''<remarks/>
+        Public Property KeyValue() As KeyValueType
+            Get
+                Return Me.keyValueField
+            End Get
+            Set
+                Me.keyValueField = value
+            End Set
+        End Property
+    End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.34209"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.w3.org/2000/09/xmldsig#")>  _
+    Partial Public Class RSAKeyValueType
+        
+        Private modulusField() As Byte
+        
+        Private exponentField() As Byte
+        
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute(DataType:="base64Binary")>  _
+        Public Property Modulus() As Byte()
+            Get
+                Return Me.modulusField
+            End Get
+            Set
+                Me.modulusField = value
+            End Set
+        End Property
+        
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute(DataType:="base64Binary")>  _
+        Public Property Exponent() As Byte()
+            Get
+                Return Me.exponentField
+            End Get
+            Set
+                Me.exponentField = value
             End Set
         End Property
     End Class
