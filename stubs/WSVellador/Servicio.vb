@@ -63,9 +63,9 @@ Public Class Servicio
                 If Not usuarios.TryGetValue(If(CStr(operacion.Element("usuario")), ""), contrasena) OrElse contrasena <> CStr(operacion.Element("contrasena")) Then
                     Return Respuesta("token", Nothing, 300, "Usuario o contrasena incorrectos")
                 End If
-                token = Guid.NewGuid().ToString("N")
-                tokens.Add(token)
-                Return Respuesta("token", token, 200, "Autenticado")
+                Dim nuevo = Guid.NewGuid().ToString("N")
+                tokens.Add(nuevo)
+                Return Respuesta("token", nuevo, 200, "Autenticado")
             Case "Timbrar"
                 If Not tokens.Contains(token) Then Return Respuesta("cfdi", Nothing, 300, "Token no valido")
                 Dim cfdi As XDocument
