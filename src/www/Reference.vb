@@ -172,8 +172,7 @@ Namespace www
         
         '''<remarks/>
         Public Overloads Sub Cancelacion_1Async(ByVal rfcEmisor As String, ByVal fecha As String, ByVal folios() As String, ByVal publicKey() As Byte, ByVal privateKey() As Byte, ByVal password As String, ByVal token As String)
-            Me.Cancelacion_1Async(rfcEmisor, fecha, folios, publicKey, privateKey, password, token, Nothing
-                )
+            Me.Cancelacion_1Async(rfcEmisor, fecha, folios, publicKey, privateKey, password, token, Nothing)
         End Sub
         
         '''<remarks/>
